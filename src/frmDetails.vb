@@ -1,0 +1,27 @@
+Public Class frmDetails
+
+    Public iType As Integer
+
+    Private Sub OK_Button_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        DialogResult = DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub frmDetails_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim ico As Bitmap
+        ' iType must be a valid index into Form1.img1 before the form loads; that image becomes
+        ' the window icon.
+        ico = TXTEVTVWR.Form1.img1.Images(iType)
+        Dim iconHandle As IntPtr = ico.GetHicon()
+        Dim i As Icon = Icon.FromHandle(iconHandle)
+        Me.Icon = i
+        DestroyIcon(i.Handle)
+        ' Clears the selection so the description opens without highlighted text.
+        txt_Description.SelectionLength = 0
+        txt_Description.SelectionStart = 0
+    End Sub
+    <Runtime.InteropServices.DllImport("user32.dll")> _
+    Private Shared Function DestroyIcon(ByVal handle As IntPtr) As Boolean
+    End Function
+
+End Class
