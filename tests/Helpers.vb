@@ -1,0 +1,50 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Plumbing shared by the tests: the program's own default Form1, its private members by
+''' reflection, and small input files.
+''' </summary>
+Module Helpers
+
+    ''' <summary>
+    ''' The default instance that My.Application shows at start; frmDetails reads from it too.
+    ''' </summary>
+    Function ShownForm1() As Form1
+        Dim f As Form1 = Global.TXTEVTVWR.My.MyProject.Forms.Form1
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    Function CallPrivate(ByVal o As Object, ByVal name As String, ByVal ParamArray args() As Object) As Object
+        Return o.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(o, args)
+    End Function
+
+    Function GetPrivate(ByVal o As Object, ByVal name As String) As Object
+        Return o.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(o)
+    End Function
+
+    Function TempFile(ByVal ext As String, ByVal ParamArray lines() As String) As String
+        Dim p As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ext)
+        File.WriteAllLines(p, lines)
+        Return p
+    End Function
+
+End Module
+
+''' <summary>
+''' Each test gets a fresh shown Form1 and closes it afterwards.
+''' </summary>
+Public MustInherit Class FormTest
+    Implements IDisposable
+
+    Protected ReadOnly f As Form1 = ShownForm1()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        f.Close()
+        f.Dispose()
+    End Sub
+
+End Class
