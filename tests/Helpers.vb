@@ -35,16 +35,29 @@ Module Helpers
 End Module
 
 ''' <summary>
-''' Each test gets a fresh shown Form1 and closes it afterwards.
+''' Each test gets a fresh shown Form1 and closes it afterwards. An exception that Windows Forms
+''' catches in an event handler fails the test.
 ''' </summary>
 Public MustInherit Class FormTest
     Implements IDisposable
 
-    Protected ReadOnly f As Form1 = ShownForm1()
+    Protected ReadOnly f As Form1
+    Private ReadOnly caught As New List(Of Exception)
+
+    Protected Sub New()
+        AddHandler Application.ThreadException, AddressOf OnThreadException
+        f = ShownForm1()
+    End Sub
+
+    Private Sub OnThreadException(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+        caught.Add(e.Exception)
+    End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         f.Close()
         f.Dispose()
+        RemoveHandler Application.ThreadException, AddressOf OnThreadException
+        Assert.Empty(caught)
     End Sub
 
 End Class
