@@ -2692,11 +2692,12 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Puts the found entry in the top row and selects row 0.
+    ''' Puts the found entry in the top row as far as the scroll bar allows and selects the row
+    ''' that shows it.
     ''' </summary>
     Private Sub MoveToLine(ByVal i As Object)
-        vsb.Value = i
-        grid.Rows(0).Selected = True
+        vsb.Value = Minimum(i, vsb.Maximum)
+        grid.CurrentCell = grid.Rows(i - vsb.Value).Cells(0)
         ' Runs again after the selection so the description box shows the found entry.
         ShowFrame()
     End Sub

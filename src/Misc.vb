@@ -24,7 +24,7 @@ Module Misc
         Dim p = s.LastIndexOf("\")
         ' No backslash, or one only at index 0, gives an empty string.
         If p > 0 Then
-            temp = s.Substring(1, p)
+            temp = s.Substring(0, p)
         End If
         GetPath = temp
     End Function
