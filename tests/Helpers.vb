@@ -26,6 +26,10 @@ Module Helpers
         Return o.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(o)
     End Function
 
+    Sub SetPrivate(ByVal o As Object, ByVal name As String, ByVal value As Object)
+        o.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(o, value)
+    End Sub
+
     Function TempFile(ByVal ext As String, ByVal ParamArray lines() As String) As String
         Dim p As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ext)
         File.WriteAllLines(p, lines)
@@ -43,6 +47,7 @@ Public MustInherit Class FormTest
 
     Protected ReadOnly f As Form1
     Private ReadOnly caught As New List(Of Exception)
+    Private answering As Timer
 
     Protected Sub New()
         AddHandler Application.ThreadException, AddressOf OnThreadException
@@ -53,7 +58,33 @@ Public MustInherit Class FormTest
         caught.Add(e.Exception)
     End Sub
 
+    ''' <summary>
+    ''' Answers each modal dialog the program opens (MsgBox, InputBox, Dialog1) from a timer, so
+    ''' that the program's ShowDialog returns; answer must close it, e.g. by setting DialogResult.
+    ''' </summary>
+    Protected Sub Answer(ByVal answer As Action(Of Form))
+        answering = New Timer With {.Interval = 50}
+        AddHandler answering.Tick, Sub()
+                                       Dim d As Form = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(o) o.Modal)
+                                       If d IsNot Nothing Then answer(d)
+                                   End Sub
+        answering.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Closes every message box with OK and collects its text.
+    ''' </summary>
+    Protected Function CloseMessages() As List(Of String)
+        Dim texts As New List(Of String)
+        Answer(Sub(d)
+                   texts.Add(GetPrivate(d, "msgbox_text"))
+                   d.DialogResult = DialogResult.OK
+               End Sub)
+        Return texts
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
+        If answering IsNot Nothing Then answering.Dispose()
         f.Close()
         f.Dispose()
         RemoveHandler Application.ThreadException, AddressOf OnThreadException
