@@ -40,7 +40,6 @@ Public Class FindTests
     <Fact>
     Public Sub FindWithoutHitSaysNotFoundAndKeepsSelection()
         LoadForty()
-        Dim messages As List(Of String) = CloseMessages()
         SetPrivate(f, "searchtext", "needle")
         PressF3()
         Assert.Equal({"not found"}, messages)

@@ -1,6 +1,8 @@
 Imports System.Reflection
 
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+' One collection on one worker thread: the forms, the clipboard and the default instances of
+' My.Forms all belong to the thread that made them.
+<Assembly: CollectionBehavior(CollectionBehavior.CollectionPerAssembly, MaxParallelThreads:=1)>
 
 ''' <summary>
 ''' Plumbing shared by the tests: the program's own default Form1, its private members by
@@ -12,6 +14,7 @@ Module Helpers
     ''' The default instance that My.Application shows at start; frmDetails reads from it too.
     ''' </summary>
     Function ShownForm1() As Form1
+        WindowsFormsSynchronizationContext.AutoInstall = False
         Dim f As Form1 = Global.TXTEVTVWR.My.MyProject.Forms.Form1
         f.Show()
         Application.DoEvents()
@@ -46,11 +49,19 @@ Public MustInherit Class FormTest
     Implements IDisposable
 
     Protected ReadOnly f As Form1
+    ''' <summary>
+    ''' Texts of the message boxes shown, each closed with OK, unless the test answers otherwise.
+    ''' </summary>
+    Protected ReadOnly messages As New List(Of String)
     Private ReadOnly caught As New List(Of Exception)
     Private answering As Timer
 
     Protected Sub New()
         AddHandler Application.ThreadException, AddressOf OnThreadException
+        Answer(Sub(d)
+                   messages.Add(GetPrivate(d, "msgbox_text"))
+                   d.DialogResult = DialogResult.OK
+               End Sub)
         f = ShownForm1()
     End Sub
 
@@ -59,10 +70,11 @@ Public MustInherit Class FormTest
     End Sub
 
     ''' <summary>
-    ''' Answers each modal dialog the program opens (MsgBox, InputBox, Dialog1) from a timer, so
-    ''' that the program's ShowDialog returns; answer must close it, e.g. by setting DialogResult.
+    ''' Answers each modal dialog the program opens (MsgBox, InputBox, Dialog1, the file dialog)
+    ''' from a timer, so that the program's ShowDialog returns; answer must close it.
     ''' </summary>
     Protected Sub Answer(ByVal answer As Action(Of Form))
+        If answering IsNot Nothing Then answering.Dispose()
         answering = New Timer With {.Interval = 50}
         AddHandler answering.Tick, Sub()
                                        Dim d As Form = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(o) o.Modal)
@@ -71,20 +83,8 @@ Public MustInherit Class FormTest
         answering.Start()
     End Sub
 
-    ''' <summary>
-    ''' Closes every message box with OK and collects its text.
-    ''' </summary>
-    Protected Function CloseMessages() As List(Of String)
-        Dim texts As New List(Of String)
-        Answer(Sub(d)
-                   texts.Add(GetPrivate(d, "msgbox_text"))
-                   d.DialogResult = DialogResult.OK
-               End Sub)
-        Return texts
-    End Function
-
     Public Sub Dispose() Implements IDisposable.Dispose
-        If answering IsNot Nothing Then answering.Dispose()
+        answering.Dispose()
         f.Close()
         f.Dispose()
         RemoveHandler Application.ThreadException, AddressOf OnThreadException

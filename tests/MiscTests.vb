@@ -7,4 +7,12 @@ Public Class MiscTests
         Assert.Equal("", Global.TXTEVTVWR.Misc.GetPath("\app.csv"))
     End Sub
 
+    <Fact>
+    Public Sub MaximumAndMinimumReturnTheSecondOnATie()
+        Assert.Equal(3, Global.TXTEVTVWR.Misc.Maximum(3, 2))
+        Assert.Equal(2, Global.TXTEVTVWR.Misc.Minimum(3, 2))
+        Assert.IsType(Of Double)(Global.TXTEVTVWR.Misc.Maximum(1, 1.0))
+        Assert.IsType(Of Double)(Global.TXTEVTVWR.Misc.Minimum(1, 1.0))
+    End Sub
+
 End Class
