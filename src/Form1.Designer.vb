@@ -66,6 +66,8 @@ Partial Class Form1
         '
         'MenuStrip1
         '
+        ' Set before the item joins MenuStrip1: Mono registers a menu shortcut only then.
+        Me.FindToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.F), System.Windows.Forms.Keys)
         Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.CopyToolStripMenuItem, Me.FilterToolStripMenuItem, Me.FindToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
@@ -118,7 +120,6 @@ Partial Class Form1
         'FindToolStripMenuItem
         '
         Me.FindToolStripMenuItem.Name = "FindToolStripMenuItem"
-        Me.FindToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.F), System.Windows.Forms.Keys)
         Me.FindToolStripMenuItem.Size = New System.Drawing.Size(54, 20)
         Me.FindToolStripMenuItem.Text = "Find ..."
         '

@@ -24,7 +24,7 @@ Public Class FindTests
                    d.Controls.OfType(Of TextBox)().Single().Text = "COMMA"
                    d.DialogResult = DialogResult.OK
                End Sub)
-        f.FindToolStripMenuItem.PerformClick()
+        CallPrivate(f, "ProcessCmdKey", Message.Create(f.grid.Handle, &H100, IntPtr.Zero, IntPtr.Zero), Keys.Control Or Keys.F)
         Assert.Equal("Entry 3 Comma here", f.txt_Description.Text)
         Assert.Equal(3, f.vsb.Value)
 
