@@ -21,8 +21,8 @@ Module Misc
 
     Function GetPath(ByVal s As String)
         Dim temp = ""
-        Dim p = s.LastIndexOf("\")
-        ' No backslash, or one only at index 0, gives an empty string.
+        Dim p = s.LastIndexOf(System.IO.Path.DirectorySeparatorChar)
+        ' No separator, or one only at index 0, gives an empty string.
         If p > 0 Then
             temp = s.Substring(0, p)
         End If

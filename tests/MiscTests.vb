@@ -1,10 +1,11 @@
 Public Class MiscTests
 
     <Fact>
-    Public Sub GetPathGivesTheTextBeforeTheLastBackslash()
-        Assert.Equal("C:\logs", Global.TXTEVTVWR.Misc.GetPath("C:\logs\app.csv"))
+    Public Sub GetPathGivesTheTextBeforeTheLastSeparator()
+        Dim folder As String = Path.Combine("logs", "app")
+        Assert.Equal(folder, Global.TXTEVTVWR.Misc.GetPath(Path.Combine(folder, "app.csv")))
         Assert.Equal("", Global.TXTEVTVWR.Misc.GetPath("app.csv"))
-        Assert.Equal("", Global.TXTEVTVWR.Misc.GetPath("\app.csv"))
+        Assert.Equal("", Global.TXTEVTVWR.Misc.GetPath(Path.DirectorySeparatorChar & "app.csv"))
     End Sub
 
     <Fact>
