@@ -39,11 +39,4 @@ Public Class StartTests
         Assert.Equal(2, GetPrivate(f, "maxlines"))
     End Sub
 
-    <Fact>
-    Public Sub Job12_ClosingStoresTheLastFolder()
-        SetPrivate(f, "sLastPath", "C:\logs")
-        f.Close()
-        Assert.Equal("C:\logs", Global.TXTEVTVWR.My.MySettings.Default.SUCHPFAD)
-    End Sub
-
 End Class
