@@ -451,10 +451,11 @@ Public Class Form1
                 ' loader starts again from the old maxlines and overwrites any partial entries.
                 maxlines = index
                 maxindex = index
-                ' vsb.Value is the display position shown in the top grid row. Example: 1500
+                ' vsb.Value is the display position shown in the top grid row. The user can
+                ' scroll it up to Maximum - LargeChange + 1; LargeChange is maxgrid. Example: 1500
                 ' entries and 30 rows give 1500 - 30 + 1 = 1471, which puts the last entry in the
                 ' bottom row.
-                vsb.Maximum = Maximum(1, index - maxgrid + 1)
+                vsb.Maximum = Maximum(1, index)
 
                 ' The index is rebuilt in file order over all entries, so any earlier filter or
                 ' sort is dropped, and filterenabled is reset to match.
@@ -595,7 +596,7 @@ Public Class Form1
                 maxlines = index
                 maxindex = index
 
-                vsb.Maximum = Maximum(1, index - maxgrid + 1)
+                vsb.Maximum = Maximum(1, index)
 
                 ReDim Me.index(maxindex)
 
@@ -714,7 +715,7 @@ Public Class Form1
                 maxlines = index
                 maxindex = index
 
-                vsb.Maximum = Maximum(1, index - maxgrid + 1)
+                vsb.Maximum = Maximum(1, index)
 
                 ReDim Me.index(maxindex)
 
@@ -852,7 +853,7 @@ Public Class Form1
                 maxlines = index
                 maxindex = index
 
-                vsb.Maximum = Maximum(1, index - maxgrid + 1)
+                vsb.Maximum = Maximum(1, index)
 
                 ReDim Me.index(maxindex)
 
@@ -973,7 +974,7 @@ Public Class Form1
                 maxlines = index
                 maxindex = index
 
-                vsb.Maximum = Maximum(1, index - maxgrid + 1)
+                vsb.Maximum = Maximum(1, index)
 
                 ReDim Me.index(maxindex)
 
@@ -1093,7 +1094,7 @@ Public Class Form1
                 maxlines = index
                 maxindex = index
 
-                vsb.Maximum = Maximum(1, index - maxgrid + 1)
+                vsb.Maximum = Maximum(1, index)
 
                 ReDim Me.index(maxindex)
 
@@ -1222,7 +1223,7 @@ Public Class Form1
                 maxlines = index
                 maxindex = index
 
-                vsb.Maximum = Maximum(1, index - maxgrid + 1)
+                vsb.Maximum = Maximum(1, index)
 
                 ReDim Me.index(maxindex)
 
@@ -1342,7 +1343,7 @@ Public Class Form1
                 maxlines = index
                 maxindex = index
 
-                vsb.Maximum = Maximum(1, index - maxgrid + 1)
+                vsb.Maximum = Maximum(1, index)
 
                 ReDim Me.index(maxindex)
                 'Index des Index-Arrays initialisieren
@@ -1467,7 +1468,7 @@ Public Class Form1
                 maxlines = index
                 maxindex = index
 
-                vsb.Maximum = Maximum(1, index - maxgrid + 1)
+                vsb.Maximum = Maximum(1, index)
 
                 ReDim Me.index(maxindex)
                 'Index des Index-Arrays initialisieren
@@ -1598,7 +1599,7 @@ Public Class Form1
                 maxlines = index
                 maxindex = index
 
-                vsb.Maximum = Maximum(1, index - maxgrid + 1)
+                vsb.Maximum = Maximum(1, index)
 
                 ReDim Me.index(maxindex)
                 'Index des Index-Arrays initialisieren
@@ -1714,7 +1715,7 @@ Public Class Form1
                 maxlines = index
                 maxindex = index
 
-                vsb.Maximum = Maximum(1, index - maxgrid + 1)
+                vsb.Maximum = Maximum(1, index)
 
                 ReDim Me.index(maxindex)
                 'Index des Index-Arrays initialisieren
@@ -1838,7 +1839,7 @@ Public Class Form1
                 maxlines = index
                 maxindex = index
 
-                vsb.Maximum = Maximum(1, index - maxgrid + 1)
+                vsb.Maximum = Maximum(1, index)
 
                 ReDim Me.index(maxindex)
                 'Index des Index-Arrays initialisieren
@@ -1863,7 +1864,7 @@ Public Class Form1
     ''' (rolling down) moves forward.
     ''' </summary>
     Private Sub Form1_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Me.MouseWheel
-        vsb.Value = Maximum(1, Minimum(vsb.Maximum, vsb.Value - e.Delta / 120))
+        vsb.Value = Maximum(1, Minimum(vsb.Maximum - vsb.LargeChange + 1, vsb.Value - e.Delta / 120))
         ShowFrame()
     End Sub
 
@@ -1895,10 +1896,10 @@ Public Class Form1
 
         ' One large scroll step is one screen of rows.
         vsb.LargeChange = maxgrid
-        ' Example: 200 entries and 15 rows allow top positions 1 to 186; with 10 entries the range
-        ' stays at 1.
+        ' Example: 200 entries and 15 rows allow top positions 1 to 200 - 15 + 1 = 186; with 10
+        ' entries the range stays at 1.
         If maxindex > maxgrid Then
-            vsb.Maximum = maxindex - maxgrid + 1
+            vsb.Maximum = maxindex
         Else
             vsb.Maximum = 1
         End If
@@ -2283,16 +2284,16 @@ Public Class Form1
                 vsb.Value = 1
                 grid.CurrentCell = grid.Rows(0).Cells(0)
             Case Keys.End
-                vsb.Value = vsb.Maximum
+                vsb.Value = vsb.Maximum - vsb.LargeChange + 1
                 grid.CurrentCell = grid.Rows(grid.Rows.Count - 1).Cells(0)
             Case Keys.PageUp
                 vsb.Value = Maximum(1, vsb.Value - maxgrid)
             Case Keys.PageDown
-                vsb.Value = Minimum(vsb.Maximum, vsb.Value + maxgrid)
+                vsb.Value = Minimum(vsb.Maximum - vsb.LargeChange + 1, vsb.Value + maxgrid)
             Case Keys.Up
                 If grid.CurrentCell.RowIndex = 0 Then vsb.Value = Maximum(1, vsb.Value - 1)
             Case Keys.Down
-                If grid.CurrentCell.RowIndex = grid.Rows.Count - 1 Then vsb.Value = Minimum(vsb.Maximum, vsb.Value + 1)
+                If grid.CurrentCell.RowIndex = grid.Rows.Count - 1 Then vsb.Value = Minimum(vsb.Maximum - vsb.LargeChange + 1, vsb.Value + 1)
             Case Keys.F3
                 ResumeSearch()
         End Select
@@ -2369,7 +2370,7 @@ Public Class Form1
     End Sub
 
     Private Sub btn_End_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_End.Click
-        vsb.Value = vsb.Maximum
+        vsb.Value = vsb.Maximum - vsb.LargeChange + 1
         grid.CurrentCell = grid.Rows(grid.Rows.Count - 1).Cells(0)
         grid.Focus()
     End Sub
@@ -2381,7 +2382,7 @@ Public Class Form1
 
         maxindex = maxlines
 
-        vsb.Maximum = Maximum(1, maxindex - maxgrid + 1)
+        vsb.Maximum = Maximum(1, maxindex)
         vsb.Value = 1
 
         ReDim index(maxindex)
@@ -2453,7 +2454,7 @@ Public Class Form1
         Next
 
 
-        vsb.Maximum = Maximum(1, maxindex - maxgrid + 1)
+        vsb.Maximum = Maximum(1, maxindex)
         vsb.Value = 1
 
         DoSorting()
@@ -2696,7 +2697,7 @@ Public Class Form1
     ''' that shows it.
     ''' </summary>
     Private Sub MoveToLine(ByVal i As Object)
-        vsb.Value = Minimum(i, vsb.Maximum)
+        vsb.Value = Minimum(i, vsb.Maximum - vsb.LargeChange + 1)
         grid.CurrentCell = grid.Rows(i - vsb.Value).Cells(0)
         ' Runs again after the selection so the description box shows the found entry.
         ShowFrame()

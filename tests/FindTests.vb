@@ -31,7 +31,7 @@ Public Class FindTests
         PressF3()
         Assert.Equal("Entry 40 Comma here", f.grid.SelectedRows(0).Cells(7).Value)
         Assert.Equal("Entry 40 Comma here", f.txt_Description.Text)
-        Assert.Equal(f.vsb.Maximum, f.vsb.Value)
+        Assert.Equal(41 - f.grid.Rows.Count, f.vsb.Value)
 
         PressF3()
         Assert.Equal("Entry 3 Comma here", f.txt_Description.Text)

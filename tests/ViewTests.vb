@@ -27,10 +27,13 @@ Public Class ViewTests
         Assert.Equal("Entry 1", f.txt_Description.Text)
         f.btn_End.PerformClick()
         Assert.Equal("Entry 100", f.grid.Rows(shown - 1).Cells(7).Value)
+        ' The lowest value the user can drag or click the scroll bar to.
+        f.vsb.Value = f.vsb.Maximum - f.vsb.LargeChange + 1
+        Assert.Equal("Entry 100", f.grid.Rows(shown - 1).Cells(7).Value)
 
         f.Height -= 100
         Assert.Equal(shown - 5, f.grid.Rows.Count)
-        Assert.Equal(101 - f.grid.Rows.Count, f.vsb.Maximum)
+        Assert.Equal(101 - f.grid.Rows.Count, f.vsb.Maximum - f.vsb.LargeChange + 1)
     End Sub
 
     <Fact>
