@@ -321,7 +321,7 @@ Public Class Form1
     Private Sub IdentifyCSV(ByVal sFile As String, ByVal bAppend As Boolean)
         Dim reader As System.IO.StreamReader
         Dim sLine As String
-        reader = New System.IO.StreamReader(sFile, New System.Text.UTF7Encoding)
+        reader = New System.IO.StreamReader(sFile, System.Text.Encoding.GetEncoding("iso-8859-1"))
         sLine = reader.ReadLine
         ' Only the header is needed; the chosen loader opens the file again from the start.
         reader.Close()
@@ -382,9 +382,9 @@ Public Class Form1
         Dim index As Integer
         Dim i As Integer
 
-        ' A fresh load clears the grid, recreates maxgrid blank rows and starts a new lines array.
-        ' Appending keeps lines and numbers the new entries after maxlines. All loaders below
-        ' share this setup.
+        ' A fresh load clears the grid, recreates maxgrid blank rows, starts a new lines array and
+        ' forgets the toggled slots. Appending keeps lines and numbers the new entries after
+        ' maxlines. All loaders below share this setup.
         If Not bAppend Then
             vsb.Maximum = 1
             'Anzahl der Zeilen im GRID festlegen
@@ -394,12 +394,13 @@ Public Class Form1
             Next
             index = 0
             ReDim lines(REDIMSTEP)
+            arrtoggle.Clear()
         Else
             index = maxlines
         End If
 
         Try
-            Using reader As New System.IO.StreamReader(sFile, New System.Text.UTF7Encoding)
+            Using reader As New System.IO.StreamReader(sFile, System.Text.Encoding.GetEncoding("iso-8859-1"))
 
                 Do
                     sLine = reader.ReadLine()
@@ -508,12 +509,13 @@ Public Class Form1
             Next
             index = 0
             ReDim lines(REDIMSTEP)
+            arrtoggle.Clear()
         Else
             index = maxlines
         End If
 
         Try
-            Using reader As New System.IO.StreamReader(sFile, New System.Text.UTF7Encoding)
+            Using reader As New System.IO.StreamReader(sFile, System.Text.Encoding.GetEncoding("iso-8859-1"))
                 Do
                     sLine = reader.ReadLine()
                     If sLine = "" Then Continue Do
@@ -579,6 +581,7 @@ Public Class Form1
                             ' commas. The outer quotes are then trimmed.
                             Do Until sRest.EndsWith(Chr(34))
                                 sLine = reader.ReadLine()
+                                If sLine Is Nothing Then Exit Do
                                 sRest &= "," & sLine
                             Loop
                             sRest = sRest.Trim(CChar(Chr(34)))
@@ -646,13 +649,14 @@ Public Class Form1
             Next
             index = 0
             ReDim lines(REDIMSTEP)
+            arrtoggle.Clear()
         Else
             index = maxlines
         End If
 
         Try
 
-            Using reader As New System.IO.StreamReader(sFile, New System.Text.UTF7Encoding)
+            Using reader As New System.IO.StreamReader(sFile, System.Text.Encoding.GetEncoding("iso-8859-1"))
 
                 ' The first line is the header and is discarded.
                 sLine = reader.ReadLine()
@@ -698,6 +702,7 @@ Public Class Form1
                     If sRest.StartsWith(Chr(34)) Then
                         Do Until sRest.EndsWith(Chr(34))
                             sLine = reader.ReadLine()
+                            If sLine Is Nothing Then Exit Do
                             sRest &= "," & sLine
                         Loop
                         sRest = sRest.Trim(CChar(Chr(34)))
@@ -765,13 +770,14 @@ Public Class Form1
             Next
             index = 0
             ReDim lines(REDIMSTEP)
+            arrtoggle.Clear()
         Else
             index = maxlines
         End If
 
         Try
 
-            Using reader As New System.IO.StreamReader(sFile, New System.Text.UTF7Encoding)
+            Using reader As New System.IO.StreamReader(sFile, System.Text.Encoding.GetEncoding("iso-8859-1"))
 
                 sLine = reader.ReadLine()
                 If sLine = """Log"",""RecNum"",""DateTime"",""Type"",""EventID"",""Source"",""Category"",""Keywords"",""UserSID"",""Username"",""Computer"",""Description""" Then
@@ -837,6 +843,7 @@ Public Class Form1
                     If sRest.StartsWith(Chr(34)) Then
                         Do Until sRest.EndsWith(Chr(34))
                             sLine = reader.ReadLine()
+                            If sLine Is Nothing Then Exit Do
                             sRest &= "," & sLine
                         Loop
                         sRest = sRest.Trim(CChar(Chr(34)))
@@ -903,13 +910,14 @@ Public Class Form1
             Next
             index = 0
             ReDim lines(REDIMSTEP)
+            arrtoggle.Clear()
         Else
             index = maxlines
         End If
 
         Try
 
-            Using reader As New System.IO.StreamReader(sFile, New System.Text.UTF7Encoding)
+            Using reader As New System.IO.StreamReader(sFile, System.Text.Encoding.GetEncoding("iso-8859-1"))
 
                 sLine = reader.ReadLine()
                 Do
@@ -958,6 +966,7 @@ Public Class Form1
                     If sRest.StartsWith(Chr(34)) Then
                         Do Until sRest.EndsWith(Chr(34))
                             sLine = reader.ReadLine()
+                            If sLine Is Nothing Then Exit Do
                             sRest &= "," & sLine
                         Loop
                         sRest = sRest.Trim(CChar(Chr(34)))
@@ -997,7 +1006,7 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Reads UTF-8, where most loaders use UTF-7, and skips the header. Only lines starting with
+    ''' Reads UTF-8, where most loaders use Latin-1, and skips the header. Only lines starting with
     ''' Fehler, Warnung or Informationen open an entry. User and Computer are set empty.
     ''' </summary>
     Private Sub LoadVISTACSVFile(ByVal sFile As String, ByVal bAppend As Boolean)
@@ -1022,6 +1031,7 @@ Public Class Form1
             Next
             index = 0
             ReDim lines(REDIMSTEP)
+            arrtoggle.Clear()
         Else
             index = maxlines
         End If
@@ -1078,6 +1088,7 @@ Public Class Form1
                     If sRest.StartsWith(Chr(34)) Then
                         Do Until sRest.EndsWith(Chr(34))
                             sLine = reader.ReadLine()
+                            If sLine Is Nothing Then Exit Do
                             sRest &= "," & sLine
                         Loop
                         sRest = sRest.Trim(CChar(Chr(34)))
@@ -1144,6 +1155,7 @@ Public Class Form1
             Next
             index = 0
             ReDim lines(REDIMSTEP)
+            arrtoggle.Clear()
         Else
             index = maxlines
         End If
@@ -1207,6 +1219,7 @@ Public Class Form1
                     If sRest.StartsWith(Chr(34)) Then
                         Do Until sRest.EndsWith(Chr(34))
                             sLine = reader.ReadLine()
+                            If sLine Is Nothing Then Exit Do
                             sRest &= "," & sLine
                         Loop
                         sRest = sRest.Trim(CChar(Chr(34)))
@@ -1276,12 +1289,13 @@ Public Class Form1
             Next
             index = 0
             ReDim lines(REDIMSTEP)
+            arrtoggle.Clear()
         Else
             index = maxlines
         End If
 
         Try
-            Using reader As New System.IO.StreamReader(sFile, New System.Text.UTF7Encoding)
+            Using reader As New System.IO.StreamReader(sFile, System.Text.Encoding.GetEncoding("iso-8859-1"))
 
                 Do
                     sLine = reader.ReadLine()
@@ -1390,6 +1404,7 @@ Public Class Form1
             Next
             index = 0
             ReDim lines(REDIMSTEP)
+            arrtoggle.Clear()
         Else
             index = maxlines
         End If
@@ -1397,7 +1412,7 @@ Public Class Form1
         Try
 
 
-            Using reader As New System.IO.StreamReader(sFile, New System.Text.UTF7Encoding)
+            Using reader As New System.IO.StreamReader(sFile, System.Text.Encoding.GetEncoding("iso-8859-1"))
 
                 Do
                     sLine = reader.ReadLine()
@@ -1451,6 +1466,7 @@ Public Class Form1
                         If sRest.StartsWith(Chr(34)) Then
                             Do Until sRest.EndsWith(Chr(34))
                                 sLine = reader.ReadLine()
+                                If sLine Is Nothing Then Exit Do
                                 sRest &= "," & sLine
                             Loop
                             sRest = sRest.Trim(CChar(Chr(34)))
@@ -1517,6 +1533,7 @@ Public Class Form1
             Next
             index = 0
             ReDim lines(REDIMSTEP)
+            arrtoggle.Clear()
         Else
             index = maxlines
         End If
@@ -1524,7 +1541,7 @@ Public Class Form1
         Try
 
 
-            Using reader As New System.IO.StreamReader(sFile, New System.Text.UTF7Encoding)
+            Using reader As New System.IO.StreamReader(sFile, System.Text.Encoding.GetEncoding("iso-8859-1"))
 
                 sLine = reader.ReadLine()
                 If sLine <> "Date,Time,Type/Level,Computer Name,Event Code,Source,Task Category,Username,Description" Then
@@ -1582,6 +1599,7 @@ Public Class Form1
                         If sRest.StartsWith(Chr(34)) Then
                             Do Until sRest.EndsWith(Chr(34))
                                 sLine = reader.ReadLine()
+                                If sLine Is Nothing Then Exit Do
                                 sRest &= "," & sLine
                             Loop
                             sRest = sRest.Trim(CChar(Chr(34)))
@@ -1646,13 +1664,14 @@ Public Class Form1
             Next
             index = 0
             ReDim lines(REDIMSTEP)
+            arrtoggle.Clear()
         Else
             index = maxlines
         End If
 
         Try
 
-            Using reader As New System.IO.StreamReader(sFile, New System.Text.UTF7Encoding)
+            Using reader As New System.IO.StreamReader(sFile, System.Text.Encoding.GetEncoding("iso-8859-1"))
 
                 sLine = reader.ReadLine()
                 If sLine <> "Typ,Datum,Uhrzeit,Quelle,Kategorie,Ereignis,Benutzer,Computer" Then
@@ -1698,6 +1717,7 @@ Public Class Form1
                     If sRest.StartsWith(Chr(34)) Then
                         Do Until sRest.EndsWith(Chr(34))
                             sLine = reader.ReadLine()
+                            If sLine Is Nothing Then Exit Do
                             sRest &= "," & sLine
                         Loop
                         sRest = sRest.Trim(CChar(Chr(34)))
@@ -1762,6 +1782,7 @@ Public Class Form1
             Next
             index = 0
             ReDim lines(REDIMSTEP)
+            arrtoggle.Clear()
         Else
             index = maxlines
         End If
@@ -1769,7 +1790,7 @@ Public Class Form1
         Try
 
 
-            Using reader As New System.IO.StreamReader(sFile, New System.Text.UTF7Encoding)
+            Using reader As New System.IO.StreamReader(sFile, System.Text.Encoding.GetEncoding("iso-8859-1"))
 
                 Do
                     sLine = reader.ReadLine()
@@ -1822,6 +1843,7 @@ Public Class Form1
                         If sRest.StartsWith(Chr(34)) Then
                             Do Until sRest.EndsWith(Chr(34))
                                 sLine = reader.ReadLine()
+                                If sLine Is Nothing Then Exit Do
                                 sRest &= "," & sLine
                             Loop
                             sRest = sRest.Trim(CChar(Chr(34)))

@@ -1,7 +1,7 @@
 Public Class StartTests
     Inherits FormTest
 
-    Private Const CSV As String = "17.03.2010,09:36:53,Service Control Manager,Information,None,7036,N/A,PC1,The service entered the running state." & vbCrLf &
+    Private Const CSV As String = "17.03.2010,09:36:53,Service Control Manager,Information,None,7036,N/A,PC1,The service entered the running state (+1 retry, C++ runtime)." & vbCrLf &
                                   "3/18/2010,10:00:00,Disk,Error,None,11,SYSTEM,PC2,The driver detected a controller error."
 
     <Fact>
@@ -28,6 +28,7 @@ Public Class StartTests
             Assert.Equal(7036, .Rows(0).Cells(3).Value)
             Assert.Equal(11, .Rows(1).Cells(3).Value)
             Assert.Equal("Service Control Manager", .Rows(0).Cells(4).Value)
+            Assert.Equal("The service entered the running state (+1 retry, C++ runtime).", .Rows(0).Cells(7).Value)
             Assert.Equal("SYSTEM", .Rows(1).Cells(5).Value)
             Assert.Equal("PC2", .Rows(1).Cells(6).Value)
             Assert.Equal("The driver detected a controller error.", .Rows(1).Cells(7).Value)
