@@ -2640,6 +2640,7 @@ Public Class Form1
     Private Sub ThisLineToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ThisLineToolStripMenuItem.Click
         Dim i As Integer
         i = grid.SelectedRows(0).Index + vsb.Value
+        If i > maxindex Then Exit Sub
 
         If Not arrtoggle.Contains(index(i)) Then
             arrtoggle.Add(index(i))
@@ -2672,6 +2673,8 @@ Public Class Form1
         hit = False
         runaround = 0
         If searchtext = "" Then Exit Sub
+        ' With no entry shown there is nothing to search, and the loop below would never end.
+        If maxindex = 0 Then MsgBox("not found") : Exit Sub
         ' A padding row past maxindex counts as the last entry.
         searchfrom = grid.SelectedRows(0).Index + vsb.Value
         If searchfrom > maxindex Then searchfrom = maxindex

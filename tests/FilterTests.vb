@@ -55,6 +55,11 @@ Public Class FilterTests
 
     <Fact>
     Public Sub Job8_ContextMenuAddsTermsAndToggles()
+        ' A blank row below the last entry has nothing to toggle.
+        f.grid.CurrentCell = f.grid.Rows(5).Cells(0)
+        f.ThisLineToolStripMenuItem.PerformClick()
+        Assert.Empty(CType(GetPrivate(f, "arrtoggle"), Collections.ArrayList))
+
         f.grid.CurrentCell = f.grid.Rows(1).Cells(0)
         f.IDToolStripMenuItem1.PerformClick()
         Assert.Equal({200}, ShownIDs())

@@ -44,6 +44,12 @@ Public Class FindTests
         PressF3()
         Assert.Equal({"not found"}, messages)
         Assert.Equal("Entry 1", f.txt_Description.Text)
+
+        ' With every entry filtered out there is nothing to find.
+        CallPrivate(f, "ApplyFilters", {"*"}, {"*"})
+        SetPrivate(f, "searchtext", "entry")
+        PressF3()
+        Assert.Equal({"not found", "not found"}, messages)
     End Sub
 
 End Class
