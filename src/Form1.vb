@@ -1998,8 +1998,10 @@ Public Class Form1
                             k = 3
                         Case 16 'Überwachungsfehler
                             k = 4
+                        Case Else
+                            k = -1
                     End Select
-                    .Rows(i).Cells(1).Value = img1.Images(k)
+                    .Rows(i).Cells(1).Value = If(k < 0, Nothing, img1.Images(k))
                     .Rows(i).Cells(2).Value = lines(index(y)).sCategory
                     .Rows(i).Cells(3).Value = lines(index(y)).iEventID
                     .Rows(i).Cells(4).Value = lines(index(y)).sEventSource
