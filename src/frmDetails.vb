@@ -15,11 +15,18 @@ Public Class frmDetails
         Dim iconHandle As IntPtr = ico.GetHicon()
         Dim i As Icon = Icon.FromHandle(iconHandle)
         Me.Icon = i
-        DestroyIcon(i.Handle)
         ' Clears the selection so the description opens without highlighted text.
         txt_Description.SelectionLength = 0
         txt_Description.SelectionStart = 0
     End Sub
+
+    ''' <summary>
+    ''' The window uses the icon handle until it closes, so the handle is released only then.
+    ''' </summary>
+    Private Sub frmDetails_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        DestroyIcon(Me.Icon.Handle)
+    End Sub
+
     <Runtime.InteropServices.DllImport("user32.dll")> _
     Private Shared Function DestroyIcon(ByVal handle As IntPtr) As Boolean
     End Function
