@@ -1277,7 +1277,7 @@ Public Class Form1
         Dim datum() As String
         Dim index As Integer
         Dim i As Integer
-        Dim l0 As Integer
+        Dim startsep As Integer
         Dim sRest As String
 
         If Not bAppend Then
@@ -1305,9 +1305,9 @@ Public Class Form1
                         ReDim Preserve lines(lines.GetUpperBound(0) + REDIMSTEP)
                     End If
 
-                    l0 = sLine.IndexOf(ControlChars.Tab)
+                    startsep = sLine.IndexOf(ControlChars.Tab)
 
-                    If l0 < 8 Or l0 > 10 Then
+                    If startsep < 8 Or startsep > 10 Then
                         'Zeile dazuhängen.
                         lines(index - 1).sDescription &= "," & sLine
                         index -= 1
@@ -1392,7 +1392,7 @@ Public Class Form1
         Dim datum() As String
         Dim index As Integer
         Dim i As Integer
-        Dim l0 As Integer
+        Dim startsep As Integer
         Dim sRest As String
 
         If Not bAppend Then
@@ -1422,9 +1422,9 @@ Public Class Form1
                         ReDim Preserve lines(lines.GetUpperBound(0) + REDIMSTEP)
                     End If
 
-                    l0 = sLine.IndexOf(",")
+                    startsep = sLine.IndexOf(",")
 
-                    If l0 < 8 Or l0 > 10 Then
+                    If startsep < 8 Or startsep > 10 Then
                         'Zeile dazuhängen.
                         lines(index - 1).sDescription &= "," & sLine
                         index -= 1
@@ -1521,7 +1521,7 @@ Public Class Form1
         Dim datum() As String
         Dim index As Integer
         Dim i As Integer
-        Dim l0 As Integer
+        Dim startsep As Integer
         Dim sRest As String
 
         If Not bAppend Then
@@ -1558,9 +1558,9 @@ Public Class Form1
                         ReDim Preserve lines(lines.GetUpperBound(0) + REDIMSTEP)
                     End If
 
-                    l0 = sLine.IndexOf(",")
+                    startsep = sLine.IndexOf(",")
 
-                    If l0 < 8 Or l0 > 10 Then
+                    If startsep < 8 Or startsep > 10 Then
                         'Zeile dazuhängen.
                         lines(index - 1).sDescription &= "," & sLine
                         index -= 1
@@ -1770,7 +1770,7 @@ Public Class Form1
         Dim datum() As String
         Dim index As Integer
         Dim i As Integer
-        Dim l0 As Integer
+        Dim startsep As Integer
         Dim sRest As String
 
         If Not bAppend Then
@@ -1800,9 +1800,9 @@ Public Class Form1
                         ReDim Preserve lines(lines.GetUpperBound(0) + REDIMSTEP)
                     End If
 
-                    l0 = sLine.IndexOf(",")
+                    startsep = sLine.IndexOf(",")
 
-                    If l0 < 8 Or l0 > 10 Then
+                    If startsep < 8 Or startsep > 10 Then
                         'Zeile dazuhängen.
                         lines(index - 1).sDescription &= "," & sLine
                         index -= 1
