@@ -2191,32 +2191,32 @@ Public Class Form1
         If l > maxindex Then Exit Sub
 
         With grid.SelectedRows(0).Cells
-            Dim bID As String
-            Dim bSource As String
-            bID = .Item(3).Value
-            bSource = .Item(4).Value
+            Dim sID As String
+            Dim sSource As String
+            sID = .Item(3).Value
+            sSource = .Item(4).Value
 
 
             Select Case sColumn
                 Case "ID"
                     Select Case sType
                         Case "I"
-                            AddFilter(bID, "", "")
+                            AddFilter(sID, "", "")
                         Case "E"
-                            AddFilter("", bID, "")
+                            AddFilter("", sID, "")
                         Case "M"
-                            AddFilter("", "", bID)
+                            AddFilter("", "", sID)
 
                     End Select
 
                 Case "Source"
                     Select Case sType
                         Case "I"
-                            AddFilter(bSource, "", "")
+                            AddFilter(sSource, "", "")
                         Case "E"
-                            AddFilter("", bSource, "")
+                            AddFilter("", sSource, "")
                         Case "M"
-                            AddFilter("", "", bSource)
+                            AddFilter("", "", sSource)
                     End Select
 
             End Select
