@@ -2425,9 +2425,9 @@ Public Class Form1
     ''' substrings.
     ''' </summary>
     Private Sub ApplyFilters(ByVal posFilter As String(), ByVal negFilter As String())
-        Dim neg As Boolean
+        Dim bShow As Boolean
         Dim l As String
-        Dim individual As String
+        Dim iPos As Integer
         Dim s, search As String
 
         'Index für Sortierung
@@ -2437,39 +2437,39 @@ Public Class Form1
         For i As Integer = 1 To maxlines
 
             'TEST EVENTTYPE
-            neg = Not ((filtertype And lines(i).bType) = 0)
+            bShow = Not ((filtertype And lines(i).bType) = 0)
             ' Example: filtertype 5 keeps Error (1) and Information (4); a Warning gives 5 And 2 =
             ' 0 and is dropped.
-            If Not neg Then Continue For
+            If Not bShow Then Continue For
 
 
             ' Only ID, source and description are searched, so an include term 101 also matches ID
             ' 1015.
             search = lines(i).iEventID & "|" & lines(i).sEventSource & "|" & lines(i).sDescription
 
-            neg = False
+            bShow = False
             'Positivfilter
             For Each l In posFilter
                 ' A "*" or empty include term accepts every entry of a passing type.
-                If l = "*" Or l = "" Then neg = True : Exit For
-                individual = InStr(search, l, CompareMethod.Text)
+                If l = "*" Or l = "" Then bShow = True : Exit For
+                iPos = InStr(search, l, CompareMethod.Text)
                 'INDIVIDUEL prüfen
-                If individual <> 0 Then neg = True
+                If iPos <> 0 Then bShow = True
             Next
             'Negativfilter
             For Each s In negFilter
                 If s = "" Then Continue For
                 ' A "*" exclude term hides every entry.
-                If s = "*" Then neg = False : Exit For
-                individual = InStr(search, s, CompareMethod.Text)
+                If s = "*" Then bShow = False : Exit For
+                iPos = InStr(search, s, CompareMethod.Text)
 
-                If individual <> 0 Then
-                    neg = False : Exit For
+                If iPos <> 0 Then
+                    bShow = False : Exit For
                 End If
 
             Next
             'POST
-            If neg Then
+            If bShow Then
                 ' index is filled in load order; DoSorting below puts it in column order.
                 maxindex += 1
                 index(maxindex) = i
