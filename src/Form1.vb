@@ -2135,7 +2135,6 @@ Public Class Form1
     ''' Fills Dialog1 from the current filter state and takes its values back on OK.
     ''' </summary>
     Private Sub FilterToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FilterToolStripMenuItem.Click
-        Dim b As Boolean
         Dim d As Windows.Forms.DialogResult
 
         With Dialog1
@@ -2151,8 +2150,6 @@ Public Class Form1
         d = Dialog1.ShowDialog()
 
         If d = Windows.Forms.DialogResult.OK Then
-
-            b = filterenabled
             With Dialog1
                 filtermark = .txt_Mark.Text
                 filterexclude = .txt_Exclude.Text
