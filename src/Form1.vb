@@ -289,7 +289,7 @@ Public Class Form1
                 IdentifyCSV(sLogfile, False)
             End If
         End If
-        Dim l As Font
+        Dim boldFont As Font
 
         With grid
             .Columns("colDateTime").Width = 125
@@ -300,10 +300,10 @@ Public Class Form1
             .Columns("colUser").Width = 90
             .Columns("colComputer").Width = 90
 
-            l = New Font(.Font, FontStyle.Bold)
+            boldFont = New Font(.Font, FontStyle.Bold)
             'Umwandeln in fett-formatierte Schrift
             For i As Integer = 0 To 7
-                .Columns(i).HeaderCell.Style.Font = l
+                .Columns(i).HeaderCell.Style.Font = boldFont
             Next
             .ColumnHeadersHeight = 10
         End With
