@@ -2546,36 +2546,35 @@ Public Class Form1
         'Line ist ausgewählt -> kopieren in die Zwischenablage
 
         Dim l As Integer
-        Dim a As String
+        Dim sText As String
 
 
         l = grid.SelectedRows(0).Index + vsb.Value
         If l > maxindex Then Exit Sub
 
         With grid.SelectedRows(0).Cells
-            a = ""
-            a = "Time: " & .Item(0).Value
+            sText = "Time: " & .Item(0).Value
 
-            a = a & vbCrLf & "Event Type: "
+            sText = sText & vbCrLf & "Event Type: "
             Select Case lines(index(l)).bType
                 Case 1
-                    a = a & "Error"
+                    sText = sText & "Error"
                 Case 2
-                    a = a & "Warning"
+                    sText = sText & "Warning"
                 Case 4
-                    a = a & "Information"
+                    sText = sText & "Information"
                 Case 8
-                    a = a & "Audit Success"
+                    sText = sText & "Audit Success"
                 Case 16
-                    a = a & "Audit Failure"
+                    sText = sText & "Audit Failure"
             End Select
-            a = a & vbCrLf & "Event ID: " & .Item(3).Value
-            a = a & vbCrLf & "Event Source: " & .Item(4).Value
-            a = a & vbCrLf & "Description:" & vbCrLf & .Item(7).Value
+            sText = sText & vbCrLf & "Event ID: " & .Item(3).Value
+            sText = sText & vbCrLf & "Event Source: " & .Item(4).Value
+            sText = sText & vbCrLf & "Description:" & vbCrLf & .Item(7).Value
 
         End With
 
-        Clipboard.SetText(a)
+        Clipboard.SetText(sText)
 
     End Sub
 
