@@ -2,7 +2,7 @@ Public Class frmDetails
 
     Public iType As Integer
 
-    Private Sub OK_Button_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         DialogResult = DialogResult.OK
         Me.Close()
     End Sub
@@ -13,8 +13,7 @@ Public Class frmDetails
         ' the window icon.
         ico = TXTEVTVWR.Form1.img1.Images(iType)
         Dim iconHandle As IntPtr = ico.GetHicon()
-        Dim i As Icon = Icon.FromHandle(iconHandle)
-        Me.Icon = i
+        Me.Icon = Icon.FromHandle(iconHandle)
         ' Clears the selection so the description opens without highlighted text.
         txt_Description.SelectionLength = 0
         txt_Description.SelectionStart = 0
