@@ -45,15 +45,15 @@ Partial Class Form1
         Me.colDescription = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.ContextMenuStrip1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.CopyToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
+        Me.ExcludeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ExcludeIDToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.IDToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.SourceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.ExcludeSourceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.IncludeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.IncludeIDToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.IDToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
-        Me.SourceToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
         Me.IncludeSourceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.IDToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem
-        Me.SourceToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem
+        Me.MarkToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.MarkIDToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
+        Me.MarkSourceToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ThisLineToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.txt_Description = New System.Windows.Forms.TextBox
         Me.vsb = New System.Windows.Forms.VScrollBar
@@ -234,7 +234,7 @@ Partial Class Form1
         '
         'ContextMenuStrip1
         '
-        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyToolStripMenuItem1, Me.ExcludeIDToolStripMenuItem, Me.IncludeIDToolStripMenuItem, Me.IncludeSourceToolStripMenuItem})
+        Me.ContextMenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.CopyToolStripMenuItem1, Me.ExcludeToolStripMenuItem, Me.IncludeToolStripMenuItem, Me.MarkToolStripMenuItem})
         Me.ContextMenuStrip1.Name = "ContextMenuStrip1"
         Me.ContextMenuStrip1.Size = New System.Drawing.Size(153, 114)
         '
@@ -244,62 +244,62 @@ Partial Class Form1
         Me.CopyToolStripMenuItem1.Size = New System.Drawing.Size(152, 22)
         Me.CopyToolStripMenuItem1.Text = "Copy"
         '
+        'ExcludeToolStripMenuItem
+        '
+        Me.ExcludeToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExcludeIDToolStripMenuItem, Me.ExcludeSourceToolStripMenuItem})
+        Me.ExcludeToolStripMenuItem.Name = "ExcludeToolStripMenuItem"
+        Me.ExcludeToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
+        Me.ExcludeToolStripMenuItem.Text = "Exclude"
+        '
         'ExcludeIDToolStripMenuItem
         '
-        Me.ExcludeIDToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.IDToolStripMenuItem, Me.SourceToolStripMenuItem})
         Me.ExcludeIDToolStripMenuItem.Name = "ExcludeIDToolStripMenuItem"
-        Me.ExcludeIDToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
-        Me.ExcludeIDToolStripMenuItem.Text = "Exclude"
+        Me.ExcludeIDToolStripMenuItem.Size = New System.Drawing.Size(110, 22)
+        Me.ExcludeIDToolStripMenuItem.Text = "ID"
         '
-        'IDToolStripMenuItem
+        'ExcludeSourceToolStripMenuItem
         '
-        Me.IDToolStripMenuItem.Name = "IDToolStripMenuItem"
-        Me.IDToolStripMenuItem.Size = New System.Drawing.Size(110, 22)
-        Me.IDToolStripMenuItem.Text = "ID"
+        Me.ExcludeSourceToolStripMenuItem.Name = "ExcludeSourceToolStripMenuItem"
+        Me.ExcludeSourceToolStripMenuItem.Size = New System.Drawing.Size(110, 22)
+        Me.ExcludeSourceToolStripMenuItem.Text = "Source"
         '
-        'SourceToolStripMenuItem
+        'IncludeToolStripMenuItem
         '
-        Me.SourceToolStripMenuItem.Name = "SourceToolStripMenuItem"
-        Me.SourceToolStripMenuItem.Size = New System.Drawing.Size(110, 22)
-        Me.SourceToolStripMenuItem.Text = "Source"
+        Me.IncludeToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.IncludeIDToolStripMenuItem, Me.IncludeSourceToolStripMenuItem})
+        Me.IncludeToolStripMenuItem.Name = "IncludeToolStripMenuItem"
+        Me.IncludeToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
+        Me.IncludeToolStripMenuItem.Text = "Include"
         '
         'IncludeIDToolStripMenuItem
         '
-        Me.IncludeIDToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.IDToolStripMenuItem1, Me.SourceToolStripMenuItem1})
         Me.IncludeIDToolStripMenuItem.Name = "IncludeIDToolStripMenuItem"
-        Me.IncludeIDToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
-        Me.IncludeIDToolStripMenuItem.Text = "Include"
-        '
-        'IDToolStripMenuItem1
-        '
-        Me.IDToolStripMenuItem1.Name = "IDToolStripMenuItem1"
-        Me.IDToolStripMenuItem1.Size = New System.Drawing.Size(110, 22)
-        Me.IDToolStripMenuItem1.Text = "ID"
-        '
-        'SourceToolStripMenuItem1
-        '
-        Me.SourceToolStripMenuItem1.Name = "SourceToolStripMenuItem1"
-        Me.SourceToolStripMenuItem1.Size = New System.Drawing.Size(110, 22)
-        Me.SourceToolStripMenuItem1.Text = "Source"
+        Me.IncludeIDToolStripMenuItem.Size = New System.Drawing.Size(110, 22)
+        Me.IncludeIDToolStripMenuItem.Text = "ID"
         '
         'IncludeSourceToolStripMenuItem
         '
-        Me.IncludeSourceToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.IDToolStripMenuItem2, Me.SourceToolStripMenuItem2, Me.ThisLineToolStripMenuItem})
         Me.IncludeSourceToolStripMenuItem.Name = "IncludeSourceToolStripMenuItem"
-        Me.IncludeSourceToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
-        Me.IncludeSourceToolStripMenuItem.Text = "Mark"
+        Me.IncludeSourceToolStripMenuItem.Size = New System.Drawing.Size(110, 22)
+        Me.IncludeSourceToolStripMenuItem.Text = "Source"
         '
-        'IDToolStripMenuItem2
+        'MarkToolStripMenuItem
         '
-        Me.IDToolStripMenuItem2.Name = "IDToolStripMenuItem2"
-        Me.IDToolStripMenuItem2.Size = New System.Drawing.Size(111, 22)
-        Me.IDToolStripMenuItem2.Text = "ID"
+        Me.MarkToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.MarkIDToolStripMenuItem, Me.MarkSourceToolStripMenuItem, Me.ThisLineToolStripMenuItem})
+        Me.MarkToolStripMenuItem.Name = "MarkToolStripMenuItem"
+        Me.MarkToolStripMenuItem.Size = New System.Drawing.Size(152, 22)
+        Me.MarkToolStripMenuItem.Text = "Mark"
         '
-        'SourceToolStripMenuItem2
+        'MarkIDToolStripMenuItem
         '
-        Me.SourceToolStripMenuItem2.Name = "SourceToolStripMenuItem2"
-        Me.SourceToolStripMenuItem2.Size = New System.Drawing.Size(111, 22)
-        Me.SourceToolStripMenuItem2.Text = "Source"
+        Me.MarkIDToolStripMenuItem.Name = "MarkIDToolStripMenuItem"
+        Me.MarkIDToolStripMenuItem.Size = New System.Drawing.Size(111, 22)
+        Me.MarkIDToolStripMenuItem.Text = "ID"
+        '
+        'MarkSourceToolStripMenuItem
+        '
+        Me.MarkSourceToolStripMenuItem.Name = "MarkSourceToolStripMenuItem"
+        Me.MarkSourceToolStripMenuItem.Size = New System.Drawing.Size(111, 22)
+        Me.MarkSourceToolStripMenuItem.Text = "Source"
         '
         'ThisLineToolStripMenuItem
         '
@@ -404,15 +404,15 @@ Partial Class Form1
     Friend WithEvents btn_End As System.Windows.Forms.Button
     Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents CopyToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExcludeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents IncludeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MarkToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ExcludeIDToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExcludeSourceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents IncludeIDToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents IncludeSourceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents IDToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SourceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents IDToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SourceToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents IDToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents SourceToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MarkIDToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MarkSourceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ThisLineToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FindToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
 

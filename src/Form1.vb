@@ -2581,27 +2581,27 @@ Public Class Form1
     Private Sub ContextMenuStrip1_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles ContextMenuStrip1.Opening
 
     End Sub
-    Private Sub IDToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IDToolStripMenuItem.Click
+    Private Sub ExcludeIDToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcludeIDToolStripMenuItem.Click
         AddFilterFromContext("ID", "E")
     End Sub
 
-    Private Sub SourceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SourceToolStripMenuItem.Click
+    Private Sub ExcludeSourceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcludeSourceToolStripMenuItem.Click
         AddFilterFromContext("Source", "E")
     End Sub
 
-    Private Sub IDToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IDToolStripMenuItem1.Click
+    Private Sub IncludeIDToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IncludeIDToolStripMenuItem.Click
         AddFilterFromContext("ID", "I")
     End Sub
 
-    Private Sub SourceToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SourceToolStripMenuItem1.Click
+    Private Sub IncludeSourceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IncludeSourceToolStripMenuItem.Click
         AddFilterFromContext("Source", "I")
     End Sub
 
-    Private Sub IDToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles IDToolStripMenuItem2.Click
+    Private Sub MarkIDToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MarkIDToolStripMenuItem.Click
         AddFilterFromContext("ID", "M")
     End Sub
 
-    Private Sub SourceToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SourceToolStripMenuItem2.Click
+    Private Sub MarkSourceToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MarkSourceToolStripMenuItem.Click
         AddFilterFromContext("Source", "M")
     End Sub
 
