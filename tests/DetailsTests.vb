@@ -2,7 +2,7 @@ Public Class DetailsTests
     Inherits FormTest
 
     <Fact>
-    Public Sub Job11_DoubleClickOpensDetailsWithEveryField()
+    Public Sub DoubleClickOpensDetailsWithEveryField()
         CallPrivate(f, "IdentifyCSV", TempFile(".csv",
             "17.03.2010,09:36:53,Service Control Manager,Information,None,7036,N/A,PC1,The service started.",
             "18.03.2010,10:00:00,Disk,Warning,Disk Cat,11,SYSTEM,PC2,The disk is slow."), False)

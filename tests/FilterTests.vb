@@ -21,7 +21,7 @@ Public Class FilterTests
     End Function
 
     <Fact>
-    Public Sub Job7_FilterDialogHidesTypesAndTermsAndMarks()
+    Public Sub FilterDialogHidesTypesAndTermsAndMarks()
         Dim dialog As Dialog1 = Nothing
         Answer(Sub(d)
                    dialog = d
@@ -54,7 +54,7 @@ Public Class FilterTests
     End Sub
 
     <Fact>
-    Public Sub Job8_ContextMenuAddsTermsAndToggles()
+    Public Sub ContextMenuAddsTermsAndToggles()
         ' A blank row below the last entry has nothing to toggle.
         f.grid.CurrentCell = f.grid.Rows(5).Cells(0)
         f.ThisLineToolStripMenuItem.PerformClick()

@@ -18,7 +18,7 @@ Public Class FindTests
     End Sub
 
     <Fact>
-    Public Sub Job10_FindSelectsHitsAndF3WrapsIncludingTheLastScreenful()
+    Public Sub FindSelectsHitsAndF3WrapsIncludingTheLastScreenful()
         LoadForty()
         Answer(Sub(d)
                    d.Controls.OfType(Of TextBox)().Single().Text = "COMMA"

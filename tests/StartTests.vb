@@ -5,7 +5,7 @@ Public Class StartTests
                                   "3/18/2010,10:00:00,Disk,Error,None,11,SYSTEM,PC2,The driver detected a controller error."
 
     <Fact>
-    Public Sub Job1_StartShowsEmptyGridAndReadsLastFolder()
+    Public Sub StartShowsEmptyGridAndReadsLastFolder()
         f.Close()
         Global.TXTEVTVWR.My.MySettings.Default.SUCHPFAD = "/var/log"
         Using g As Form1 = ShownForm1()
@@ -20,7 +20,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub Job2_CsvFromCommandLineFillsGrid()
+    Public Sub CsvFromCommandLineFillsGrid()
         CallPrivate(f, "IdentifyCSV", TempFile(".csv", CSV), False)
         With f.grid
             Assert.Equal(New Date(2010, 3, 17, 9, 36, 53), .Rows(0).Cells(0).Value)

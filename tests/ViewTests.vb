@@ -6,7 +6,7 @@ Public Class ViewTests
     End Function
 
     <Fact>
-    Public Sub Job5_BrowseShowsTheEntriesAtTheScrollPosition()
+    Public Sub BrowseShowsTheEntriesAtTheScrollPosition()
         Dim rows As New List(Of String)
         For i As Integer = 1 To 100
             rows.Add(String.Format("01.02.2010,10:00:00,Src,Information,None,{0},N/A,PC,Entry {0}", i))
@@ -37,7 +37,7 @@ Public Class ViewTests
     End Sub
 
     <Fact>
-    Public Sub Job6_HeaderClicksSortAndReverse()
+    Public Sub HeaderClicksSortAndReverse()
         CallPrivate(f, "LoadCSVFile", TempFile(".csv",
             "03.03.2010,10:00:00,B,Warning,None,5,N/A,PC,one",
             "01.03.2010,10:00:00,A,Error,None,7,N/A,PC,two",
@@ -59,7 +59,7 @@ Public Class ViewTests
     End Sub
 
     <Fact>
-    Public Sub Job9_CopyPutsTheSelectedEntryOnTheClipboard()
+    Public Sub CopyPutsTheSelectedEntryOnTheClipboard()
         CallPrivate(f, "LoadCSVFile", TempFile(".csv",
             "17.03.2010,09:36:53,Src,Error,None,1,N/A,PC1,first",
             "18.03.2010,10:00:00,Disk,Audit Failure,None,11,N/A,PC1,second"), False)
