@@ -584,7 +584,7 @@ Public Class Form1
                                 If sLine Is Nothing Then Exit Do
                                 sRest &= "," & sLine
                             Loop
-                            sRest = sRest.Trim(CChar(Chr(34)))
+                            sRest = sRest.Trim(Chr(34))
                         End If
 
                         ' Undoes CSV quote doubling for every description, quoted or not: "a ""b""
@@ -679,14 +679,14 @@ Public Class Form1
                     End If
 
                     ' DateConvert chooses US or German parsing by the presence of a slash.
-                    lines(index).dDateTime = DateConvert(output(1).Trim(CChar(Chr(34))))
+                    lines(index).dDateTime = DateConvert(output(1).Trim(Chr(34)))
 
-                    lines(index).sEventSource = output(4).Trim(CChar(Chr(34)))
-                    lines(index).bType = GetEventType(output(2).Trim(CChar(Chr(34))))
-                    lines(index).sCategory = output(5).Trim(CChar(Chr(34)))
-                    lines(index).iEventID = CInt(output(3).Trim(CChar(Chr(34))))
-                    lines(index).sUser = output(7).Trim(CChar(Chr(34)))
-                    lines(index).sComputer = output(6).Trim(CChar(Chr(34)))
+                    lines(index).sEventSource = output(4).Trim(Chr(34))
+                    lines(index).bType = GetEventType(output(2).Trim(Chr(34)))
+                    lines(index).sCategory = output(5).Trim(Chr(34))
+                    lines(index).iEventID = CInt(output(3).Trim(Chr(34)))
+                    lines(index).sUser = output(7).Trim(Chr(34))
+                    lines(index).sComputer = output(6).Trim(Chr(34))
 
                     If output.Length = 9 Then
                         sRest = output(8)
@@ -705,7 +705,7 @@ Public Class Form1
                             If sLine Is Nothing Then Exit Do
                             sRest &= "," & sLine
                         Loop
-                        sRest = sRest.Trim(CChar(Chr(34)))
+                        sRest = sRest.Trim(Chr(34))
                     End If
 
                     sRest = sRest.Replace(Chr(34) & Chr(34), Chr(34))
@@ -821,13 +821,13 @@ Public Class Form1
                         Exit Sub
                     End If
 
-                    lines(index).dDateTime = DateConvert(output(1).Trim(CChar(Chr(34))))
-                    lines(index).sEventSource = output(4).Trim(CChar(Chr(34)))
-                    lines(index).bType = GetEventType(output(2).Trim(CChar(Chr(34))))
-                    lines(index).sCategory = output(5).Trim(CChar(Chr(34)))
-                    lines(index).iEventID = CInt(output(3).Trim(CChar(Chr(34))))
-                    lines(index).sUser = output(7).Trim(CChar(Chr(34)))
-                    lines(index).sComputer = output(6).Trim(CChar(Chr(34)))
+                    lines(index).dDateTime = DateConvert(output(1).Trim(Chr(34)))
+                    lines(index).sEventSource = output(4).Trim(Chr(34))
+                    lines(index).bType = GetEventType(output(2).Trim(Chr(34)))
+                    lines(index).sCategory = output(5).Trim(Chr(34))
+                    lines(index).iEventID = CInt(output(3).Trim(Chr(34)))
+                    lines(index).sUser = output(7).Trim(Chr(34))
+                    lines(index).sComputer = output(6).Trim(Chr(34))
 
                     If output.Length = 9 Then
                         sRest = output(8)
@@ -846,7 +846,7 @@ Public Class Form1
                             If sLine Is Nothing Then Exit Do
                             sRest &= "," & sLine
                         Loop
-                        sRest = sRest.Trim(CChar(Chr(34)))
+                        sRest = sRest.Trim(Chr(34))
                     End If
 
                     sRest = sRest.Replace(Chr(34) & Chr(34), Chr(34))
@@ -943,14 +943,14 @@ Public Class Form1
 
                     ' CPFEDateTime reads the date by fixed character positions; see the example
                     ' there.
-                    lines(index).dDateTime = CPFEDateTime(output(2).Trim(CChar(Chr(34))))
+                    lines(index).dDateTime = CPFEDateTime(output(2).Trim(Chr(34)))
 
-                    lines(index).sEventSource = output(5).Trim(CChar(Chr(34)))
-                    lines(index).bType = GetEventType(output(3).Trim(CChar(Chr(34))))
-                    lines(index).sCategory = output(6).Trim(CChar(Chr(34)))
-                    lines(index).iEventID = CInt(output(4).Trim(CChar(Chr(34))))
-                    lines(index).sUser = output(9).Trim(CChar(Chr(34)))
-                    lines(index).sComputer = output(10).Trim(CChar(Chr(34)))
+                    lines(index).sEventSource = output(5).Trim(Chr(34))
+                    lines(index).bType = GetEventType(output(3).Trim(Chr(34)))
+                    lines(index).sCategory = output(6).Trim(Chr(34))
+                    lines(index).iEventID = CInt(output(4).Trim(Chr(34)))
+                    lines(index).sUser = output(9).Trim(Chr(34))
+                    lines(index).sComputer = output(10).Trim(Chr(34))
 
                     If output.Length = 12 Then
                         sRest = output(11)
@@ -969,7 +969,7 @@ Public Class Form1
                             If sLine Is Nothing Then Exit Do
                             sRest &= "," & sLine
                         Loop
-                        sRest = sRest.Trim(CChar(Chr(34)))
+                        sRest = sRest.Trim(Chr(34))
                     End If
 
                     sRest = sRest.Replace(Chr(34) & Chr(34), Chr(34))
@@ -1067,10 +1067,10 @@ Public Class Form1
                     End If
 
                     lines(index).dDateTime = DateConvert(output(1).Trim(Chr(34)))
-                    lines(index).sEventSource = output(2).Trim(CChar(Chr(34)))
-                    lines(index).bType = GetEventType(output(0).Trim(CChar(Chr(34))))
-                    lines(index).sCategory = output(4).Trim(CChar(Chr(34)))
-                    lines(index).iEventID = CInt(output(3).Trim(CChar(Chr(34))))
+                    lines(index).sEventSource = output(2).Trim(Chr(34))
+                    lines(index).bType = GetEventType(output(0).Trim(Chr(34)))
+                    lines(index).sCategory = output(4).Trim(Chr(34))
+                    lines(index).iEventID = CInt(output(3).Trim(Chr(34)))
                     lines(index).sUser = ""
                     lines(index).sComputer = ""
 
@@ -1091,7 +1091,7 @@ Public Class Form1
                             If sLine Is Nothing Then Exit Do
                             sRest &= "," & sLine
                         Loop
-                        sRest = sRest.Trim(CChar(Chr(34)))
+                        sRest = sRest.Trim(Chr(34))
                     End If
 
                     sRest = sRest.Replace(Chr(34) & Chr(34), Chr(34))
@@ -1198,10 +1198,10 @@ Public Class Form1
                     End If
 
                     lines(index).dDateTime = DateConvert(output(1).Trim(Chr(34)))
-                    lines(index).sEventSource = output(2).Trim(CChar(Chr(34)))
-                    lines(index).bType = GetEventType(output(0).Trim(CChar(Chr(34))))
-                    lines(index).sCategory = output(4).Trim(CChar(Chr(34)))
-                    lines(index).iEventID = CInt(output(3).Trim(CChar(Chr(34))))
+                    lines(index).sEventSource = output(2).Trim(Chr(34))
+                    lines(index).bType = GetEventType(output(0).Trim(Chr(34)))
+                    lines(index).sCategory = output(4).Trim(Chr(34))
+                    lines(index).iEventID = CInt(output(3).Trim(Chr(34)))
                     lines(index).sUser = ""
                     lines(index).sComputer = ""
 
@@ -1222,7 +1222,7 @@ Public Class Form1
                             If sLine Is Nothing Then Exit Do
                             sRest &= "," & sLine
                         Loop
-                        sRest = sRest.Trim(CChar(Chr(34)))
+                        sRest = sRest.Trim(Chr(34))
                     End If
 
                     sRest = sRest.Replace(Chr(34) & Chr(34), Chr(34))
@@ -1469,7 +1469,7 @@ Public Class Form1
                                 If sLine Is Nothing Then Exit Do
                                 sRest &= "," & sLine
                             Loop
-                            sRest = sRest.Trim(CChar(Chr(34)))
+                            sRest = sRest.Trim(Chr(34))
                         End If
 
                         sRest = sRest.Replace(Chr(34) & Chr(34), Chr(34))
@@ -1602,7 +1602,7 @@ Public Class Form1
                                 If sLine Is Nothing Then Exit Do
                                 sRest &= "," & sLine
                             Loop
-                            sRest = sRest.Trim(CChar(Chr(34)))
+                            sRest = sRest.Trim(Chr(34))
                         End If
 
                         sRest = sRest.Replace(Chr(34) & Chr(34), Chr(34))
@@ -1720,7 +1720,7 @@ Public Class Form1
                             If sLine Is Nothing Then Exit Do
                             sRest &= "," & sLine
                         Loop
-                        sRest = sRest.Trim(CChar(Chr(34)))
+                        sRest = sRest.Trim(Chr(34))
                     End If
 
                     sRest = sRest.Replace(Chr(34) & Chr(34), Chr(34))
@@ -1846,7 +1846,7 @@ Public Class Form1
                                 If sLine Is Nothing Then Exit Do
                                 sRest &= "," & sLine
                             Loop
-                            sRest = sRest.Trim(CChar(Chr(34)))
+                            sRest = sRest.Trim(Chr(34))
                         End If
 
                         sRest = sRest.Replace(Chr(34) & Chr(34), Chr(34))
